@@ -426,7 +426,7 @@ Module basCheckInput
         Next lp
     End Sub
 
-    Function pPutErrMsg(ByRef rstrMsg As String, ByRef rintBKind As Short, ByRef rstrTitle As String, ByRef rval As Object) As Object
+    Function pPutErrMsg(ByRef rstrMsg As String, ByRef rintBKind As Short, ByRef rstrTitle As String, Optional ByRef rval As Object = Nothing) As Object
         Dim ret As Short
         ' Kinds 0 to 4 choose the icon and buttons. Any other kind shows nothing and returns 0.
         Select Case rintBKind

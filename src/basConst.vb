@@ -307,6 +307,25 @@ Module basConst
 
     Public gclsDB As DBClass     'DBクラス
 
+    '関数戻り値
+    Public Const FUNCTION_TRUE As Short = -1
+    Public Const FUNCTION_FALSE As Short = 0
+    'DBClass.GetCodeData / DataReader の正常終了値
+    Public Const GRAD_ERR_EMPTY As Short = -1
+    'DB処理の戻り値
+    Public Const cDBS_Success As Short = -1
+    Public Const cDBS_Err As Short = 0
+    '入力チェックの戻り値（cInpCHK_NOT_INPUT はメッセージボックスのキャンセル）
+    Public Const cInpCHK_NOT_ERROR As Short = -1
+    Public Const cInpCHK_ERROR As Short = 0
+    Public Const cInpCHK_NOT_INPUT As Short = 2
+    '選択行なし
+    Public Const SEL_ERROR As Short = -1
+    'メッセージボックスのタイトル
+    Public Const gstrSysName As String = "公共工事土量調査入力システム"
+    Public Const gkMsgDbErrExe As String = "DBよりデータ取得時にエラーが発生しました。"
+    Public gstrExeErrMSG As String
+
     '制約条件確認用"03_制約条件"を参考にすること(計做参照）
     '対象バージョン=01
     Public glngMasterVer As Integer 'マスタバージョン

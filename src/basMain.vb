@@ -36,6 +36,11 @@ Module basMain
 
     End Function
 
+    '二重起動の判定：同じプロセス名で自分以外が起動していれば True
+    Private Function PrevInstance() As Boolean
+        Return Process.GetProcessesByName(Process.GetCurrentProcess.ProcessName).Length > 1
+    End Function
+
     '----------------------------------------------------
     '   main
     '公共工事土量調査システム　初期処理
