@@ -18,21 +18,7 @@ Module basConst
     Public gintYoteiSel As Short         '予定工事選択
 
     'windowsAPI
-    Declare Function GetPrivateProfileString Lib "kernel32" Alias "GetPrivateProfileStringA" (ByVal lpApplicationName As String, ByVal lpKeyName As String, ByVal lpDefault As String, ByVal lpReturnedString As String, ByVal nSize As Integer, ByVal lpFileName As String) As Integer
-
-    '２００５．８．１６　ノータッチさせるためのAPI
-    Public Declare Function GetSystemMenu Lib "user32" (ByVal hwnd As Integer, ByVal bRevert As Integer) As Integer
-    ''' <summary>
-    ''' With MF_BYCOMMAND, nPosition is a command ID such as SC_CLOSE. With MF_BYPOSITION, it is the
-    ''' zero-based index of the menu item.
-    ''' </summary>
-    Public Declare Function RemoveMenu Lib "user32" (ByVal hMenu As Integer, ByVal nPosition As Integer, ByVal wFlags As Integer) As Integer
     Public Declare Function SetForegroundWindow Lib "user32" (ByVal hwnd As Integer) As Integer
-    ''' <summary>
-    ''' hwnd and the return values are declared as 32-bit Integer, so a handle passed in must fit in
-    ''' 32 bits.
-    ''' </summary>
-    Public Declare Function SetWindowPos Lib "user32" (ByVal hwnd As Integer, ByVal hWndInsertAfter As Integer, ByVal x As Integer, ByVal y As Integer, ByVal cx As Integer, ByVal cy As Integer, ByVal wFlags As Integer) As Integer
 
     '移植定数
     Public Const MF_BYCOMMAND As Integer = &H0

@@ -33,13 +33,6 @@ Module basGetTime
     End Function
 
 
-
-    ''' <summary>
-    ''' Requires a SYSTEMTIME layout of eight 16-bit fields in the order declared below.
-    ''' </summary>
-    Public Declare Sub GetLocalTime Lib "kernel32" (ByRef lpSystemTime As SYSTEMTIME)
-
-
     Public Structure SYSTEMTIME
         Dim wYear As Short
         Dim wMonth As Short

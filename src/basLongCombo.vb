@@ -31,8 +31,6 @@ Module basLongCombo
 	Public Const VK_UP As Short = &H26s
 	Public Const VK_RETURN As Short = &HDs
 	Public Const CB_GETDROPPEDSTATE As Short = &H157
-	' GetKeyState関数で使用される仮想キーコード
-	Declare Function GetKeyState Lib "user32" (ByVal nVirtKey As Integer) As Short
 	''' <summary>
 	''' lParam is declared ByRef String, so callers pass CStr(0) as filler. The messages sent here
 	''' do not read lParam.

@@ -36,9 +36,22 @@ Module basMain
 
     End Function
 
-    '二重起動の判定：同じプロセス名で自分以外が起動していれば True
+    '二重起動の判定：自分以外に同じプログラムのプロセスがあれば True
+    '（Mono ではほかのプロセスの名前が mono になるため、そのコマンドラインも見る）
     Private Function PrevInstance() As Boolean
-        Return Process.GetProcessesByName(Process.GetCurrentProcess.ProcessName).Length > 1
+        Dim prcMe As Process = Process.GetCurrentProcess
+        Dim strExe As String = IO.Path.GetFileName(GetType(basMain).Assembly.Location)
+        For Each prc As Process In Process.GetProcesses
+            Dim strCmd As String = "/proc/" & prc.Id & "/cmdline"
+            If prc.Id = prcMe.Id Then
+            ElseIf prc.ProcessName = prcMe.ProcessName Then
+                Return True
+            ElseIf IO.File.Exists(strCmd) Then
+                Dim strArgs() As String = IO.File.ReadAllText(strCmd).Split(ChrW(0))
+                If IO.Path.GetFileName(strArgs(0)).StartsWith("mono") AndAlso Array.Exists(strArgs, Function(a) IO.Path.GetFileName(a) = strExe) Then Return True
+            End If
+        Next
+        Return False
     End Function
 
     '----------------------------------------------------

@@ -46,21 +46,21 @@ Partial Friend Class frmZissekiTouroku
 		Dim Index As Short = cboDKubun.GetIndex(eventSender)
 		' LostFocusCombo runs only when GetKeyState(9) is negative. Leaving the box any other way
 		' skips it.
-		If basLongCombo.GetKeyState(9) < 0 Then
+		If Win32.GetKeyState(9) < 0 Then
 			basLongCombo.LostFocusCombo()
 		End If
 	End Sub
 
 	Private Sub cboZyokyo_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cboZyokyo.Leave
 		Dim Index As Short = cboZyokyo.GetIndex(eventSender)
-		If basLongCombo.GetKeyState(9) < 0 Then
+		If Win32.GetKeyState(9) < 0 Then
 			basLongCombo.LostFocusCombo()
 		End If
 	End Sub
 
 	Private Sub cboSyobunUmu_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cboSyobunUmu.Leave
 		Dim Index As Short = cboSyobunUmu.GetIndex(eventSender)
-		If basLongCombo.GetKeyState(9) < 0 Then
+		If Win32.GetKeyState(9) < 0 Then
 			basLongCombo.LostFocusCombo()
 		End If
 	End Sub
