@@ -167,12 +167,13 @@ Namespace Global.Microsoft.VisualBasic.Compatibility.VB6
     <HideModuleName()>
     Public Module Support
 
-        ''' <summary>VB6's Format: dates take VB6's tokens (mm month after a day/year, nn minute), numbers .NET's.</summary>
+        ''' <summary>VB6's Format: dates take VB6's tokens (mm month, nn minute), numbers and numeric text .NET's.</summary>
         Public Function Format(ByVal expression As Object, Optional ByVal style As String = "") As String
             If TypeOf expression Is Date OrElse (TypeOf expression Is String AndAlso Not IsNumeric(expression) AndAlso IsDate(expression)) Then
                 Dim pattern As String = style.Replace("hh", "HH").Replace("mm", "MM").Replace("nn", "mm")
                 Return CDate(expression).ToString(pattern)
             End If
+            If TypeOf expression Is String AndAlso IsNumeric(expression) Then expression = CDec(expression)
             Return Strings.Format(expression, style)
         End Function
 
