@@ -2,57 +2,45 @@
 ' on this machine: the control arrays the designers use, VB6.Format and the twips conversions.
 ' Only the members the program calls are here.
 Imports System.ComponentModel
+Imports System.Linq
 
 Namespace Global.Microsoft.VisualBasic.Compatibility.VB6
 
     ''' <summary>Members of a VB6 control array, keyed by their index; hooks each member's events.</summary>
-    Public MustInherit Class BaseControlArray
+    Public MustInherit Class BaseControlArray(Of T As Control)
         Inherits Component
         Implements ISupportInitialize
 
-        Protected ReadOnly mItems As New SortedDictionary(Of Short, Control)
-
-        Public Sub New()
-        End Sub
+        Private ReadOnly mItems As New SortedDictionary(Of Short, T)
 
         Public Sub New(ByVal container As IContainer)
             container.Add(Me)
         End Sub
 
-        Public Sub SetIndex(ByVal ctl As Control, ByVal index As Short)
+        Public Sub SetIndex(ByVal ctl As T, ByVal index As Short)
             mItems(index) = ctl
             HookEvents(ctl)
         End Sub
 
         Public Function GetIndex(ByVal ctl As Object) As Short
-            For Each pair As KeyValuePair(Of Short, Control) In mItems
+            For Each pair As KeyValuePair(Of Short, T) In mItems
                 If pair.Value Is ctl Then Return pair.Key
             Next
             Return -1
         End Function
 
         Public Function UBound() As Short
-            Dim last As Short = -1
-            For Each key As Short In mItems.Keys
-                last = key
-            Next
-            Return last
+            Return mItems.Keys.Last()
         End Function
 
-        Public Function LBound() As Short
-            For Each key As Short In mItems.Keys
-                Return key
-            Next
-            Return 0
-        End Function
-
-        Public ReadOnly Property Count() As Short
+        Default Public ReadOnly Property Item(ByVal index As Short) As T
             Get
-                Return CShort(mItems.Count)
+                Return mItems(index)
             End Get
         End Property
 
-        Protected MustOverride Sub HookEvents(ByVal ctl As Control)
+        Protected Overridable Sub HookEvents(ByVal ctl As T)
+        End Sub
 
         Public Sub BeginInit() Implements ISupportInitialize.BeginInit
         End Sub
@@ -61,61 +49,35 @@ Namespace Global.Microsoft.VisualBasic.Compatibility.VB6
         End Sub
     End Class
 
+    Public Class LabelArray
+        Inherits BaseControlArray(Of Label)
+        Public Sub New(ByVal container As IContainer)
+            MyBase.New(container)
+        End Sub
+    End Class
+
+    Public Class GroupBoxArray
+        Inherits BaseControlArray(Of GroupBox)
+        Public Sub New(ByVal container As IContainer)
+            MyBase.New(container)
+        End Sub
+    End Class
+
     Public Class ButtonArray
-        Inherits BaseControlArray
+        Inherits BaseControlArray(Of Button)
         Public Event Click As EventHandler
 
         Public Sub New(ByVal container As IContainer)
             MyBase.New(container)
         End Sub
 
-        Default Public ReadOnly Property Item(ByVal index As Short) As Button
-            Get
-                Return CType(mItems(index), Button)
-            End Get
-        End Property
-
-        Protected Overrides Sub HookEvents(ByVal ctl As Control)
+        Protected Overrides Sub HookEvents(ByVal ctl As Button)
             AddHandler ctl.Click, Sub(s, e) RaiseEvent Click(s, e)
         End Sub
     End Class
 
-    Public Class LabelArray
-        Inherits BaseControlArray
-
-        Public Sub New(ByVal container As IContainer)
-            MyBase.New(container)
-        End Sub
-
-        Default Public ReadOnly Property Item(ByVal index As Short) As Label
-            Get
-                Return CType(mItems(index), Label)
-            End Get
-        End Property
-
-        Protected Overrides Sub HookEvents(ByVal ctl As Control)
-        End Sub
-    End Class
-
-    Public Class GroupBoxArray
-        Inherits BaseControlArray
-
-        Public Sub New(ByVal container As IContainer)
-            MyBase.New(container)
-        End Sub
-
-        Default Public ReadOnly Property Item(ByVal index As Short) As GroupBox
-            Get
-                Return CType(mItems(index), GroupBox)
-            End Get
-        End Property
-
-        Protected Overrides Sub HookEvents(ByVal ctl As Control)
-        End Sub
-    End Class
-
     Public Class TextBoxArray
-        Inherits BaseControlArray
+        Inherits BaseControlArray(Of TextBox)
         Public Event KeyPress As KeyPressEventHandler
         Public Event Leave As EventHandler
 
@@ -123,20 +85,14 @@ Namespace Global.Microsoft.VisualBasic.Compatibility.VB6
             MyBase.New(container)
         End Sub
 
-        Default Public ReadOnly Property Item(ByVal index As Short) As TextBox
-            Get
-                Return CType(mItems(index), TextBox)
-            End Get
-        End Property
-
-        Protected Overrides Sub HookEvents(ByVal ctl As Control)
+        Protected Overrides Sub HookEvents(ByVal ctl As TextBox)
             AddHandler ctl.KeyPress, Sub(s, e) RaiseEvent KeyPress(s, e)
             AddHandler ctl.Leave, Sub(s, e) RaiseEvent Leave(s, e)
         End Sub
     End Class
 
     Public Class ComboBoxArray
-        Inherits BaseControlArray
+        Inherits BaseControlArray(Of ComboBox)
         Public Event SelectedIndexChanged As EventHandler
         Public Event KeyPress As KeyPressEventHandler
         Public Event KeyDown As KeyEventHandler
@@ -147,19 +103,12 @@ Namespace Global.Microsoft.VisualBasic.Compatibility.VB6
             MyBase.New(container)
         End Sub
 
-        Default Public ReadOnly Property Item(ByVal index As Short) As ComboBox
-            Get
-                Return CType(mItems(index), ComboBox)
-            End Get
-        End Property
-
-        Protected Overrides Sub HookEvents(ByVal ctl As Control)
-            Dim cbo As ComboBox = CType(ctl, ComboBox)
-            AddHandler cbo.SelectedIndexChanged, Sub(s, e) RaiseEvent SelectedIndexChanged(s, e)
-            AddHandler cbo.KeyPress, Sub(s, e) RaiseEvent KeyPress(s, e)
-            AddHandler cbo.KeyDown, Sub(s, e) RaiseEvent KeyDown(s, e)
-            AddHandler cbo.Leave, Sub(s, e) RaiseEvent Leave(s, e)
-            AddHandler cbo.DrawItem, Sub(s, e) RaiseEvent DrawItem(s, e)
+        Protected Overrides Sub HookEvents(ByVal ctl As ComboBox)
+            AddHandler ctl.SelectedIndexChanged, Sub(s, e) RaiseEvent SelectedIndexChanged(s, e)
+            AddHandler ctl.KeyPress, Sub(s, e) RaiseEvent KeyPress(s, e)
+            AddHandler ctl.KeyDown, Sub(s, e) RaiseEvent KeyDown(s, e)
+            AddHandler ctl.Leave, Sub(s, e) RaiseEvent Leave(s, e)
+            AddHandler ctl.DrawItem, Sub(s, e) RaiseEvent DrawItem(s, e)
         End Sub
     End Class
 
