@@ -125,9 +125,9 @@ Partial Friend Class frmYoteiTouroku
 				txtMail.Text = rrs.Item("CHARGE_E_MAIL_ADDRESS")
 			End If
 			
-			'調査ランクを画面に表示
-			If IsDBNull(rrs.Item("SURVEY_RANK")) = False Then
-				strTemp = rrs.Item("SURVEY_RANK")
+			'情報ランクを画面に表示
+			If IsDBNull(rrs.Item("INFORMATION_RANK")) = False Then
+				strTemp = rrs.Item("INFORMATION_RANK")
 				' The code is read as a string and converted to Short because the lookup takes a
 				' numeric code. Text that is not numeric raises an error and ends the load with
 				' failure.
