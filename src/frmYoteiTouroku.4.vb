@@ -168,9 +168,9 @@ Partial Friend Class frmYoteiTouroku
 		If gintYoteiSel = 1 And chkDel.CheckState = CheckState.Checked Then
 			intzissekiCount = mChkZisseki(musrKouziInfo)
 
-			' Only a result of -1 from mChkZisseki leads to the warning that actual-work data is
-			' deleted as well.
-			If intzissekiCount <> -1 Then
+			' mChkZisseki returns SEL_ERROR when no actual-work row exists; any other result leads
+			' to the warning that actual-work data is deleted as well.
+			If intzissekiCount = SEL_ERROR Then
 				strMsg = "削除してもよろしいですか？"
 			Else
 				strMsg = "削除を実行すると、実績工事の情報も削除されます。よろしいですか？"
