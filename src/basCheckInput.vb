@@ -331,14 +331,14 @@ Module basCheckInput
                 '本セットのルーチン内では領域内に制限できればよいと思う
                 If Errflg Then
                     Call pPutErrMsg("入力制限を超えました。土量は７桁まで入力できます。", 0, "公共工事土量調査入力システム", rval)
-                    Call w_Ctrl.SetFocus()
+                    Call w_Ctrl.Focus()
                     w_Value = 0
                 End If
 
             Else
                 Errflg = -1
                 Call pPutErrMsg("半角数字を入力してください。", 0, "公共工事土量調査入力システム", rval)
-                Call w_Ctrl.SetFocus()
+                Call w_Ctrl.Focus()
             End If
 
         End If
