@@ -391,7 +391,7 @@ Friend Class frmKouziList
 
         '2002/11/14修正
         If glngSelRow <> 0 Then
-            gridView.CurrentCell = gridView.Rows(glngSelRow - 1).Cells(0)
+            If glngSelRow <= intSoeji Then gridView.CurrentCell = gridView.Rows(glngSelRow - 1).Cells(0) ' 最後の1件を削除した後は空の一覧
 
             glngSelRow = 0 '2002/11/11  クリア追加
             gblnSelRow = 0 '2002/11/14  選択行モードクリア()
