@@ -90,47 +90,54 @@ Namespace Global.System.Data.OleDb
     End Class
 
     Public Class OleDbCommand
-        Private ReadOnly mCmd As New SqliteCommand
+        Private mText As String
         Public Property Connection As OleDbConnection
         Public Property Transaction As OleDbTransaction
 
         Public Property CommandText As String
             Get
-                Return mCmd.CommandText
+                Return mText
             End Get
             Set(ByVal value As String)
-                mCmd.CommandText = Regex.Replace(value, "SELECT\s+DISTINCTROW\b", "SELECT DISTINCT", RegexOptions.IgnoreCase)
+                mText = Regex.Replace(value, "SELECT\s+DISTINCTROW\b", "SELECT DISTINCT", RegexOptions.IgnoreCase)
             End Set
         End Property
 
-        ''' <summary>Binds to the connection, and to the transaction only while it is still open.</summary>
+        ''' <summary>A new SQLite command for each run, bound to the connection, and to the transaction only while it is
+        ''' still open. It is disposed after the run (a reader's when the reader closes): an unfinalized statement
+        ''' would keep the file open after Close.</summary>
         Private Function Prepared() As SqliteCommand
-            mCmd.Connection = Connection.Sqlite
-            mCmd.Transaction = If(Transaction Is Nothing OrElse Transaction.Done, Nothing, Transaction.Sqlite)
-            Return mCmd
+            Return New SqliteCommand(mText, Connection.Sqlite, If(Transaction Is Nothing OrElse Transaction.Done, Nothing, Transaction.Sqlite))
         End Function
 
         Public Function ExecuteNonQuery() As Integer
-            Return Prepared().ExecuteNonQuery()
+            Using cmd As SqliteCommand = Prepared()
+                Return cmd.ExecuteNonQuery()
+            End Using
         End Function
 
         Public Function ExecuteScalar() As Object
-            Return Prepared().ExecuteScalar()
+            Using cmd As SqliteCommand = Prepared()
+                Return cmd.ExecuteScalar()
+            End Using
         End Function
 
         Public Function ExecuteReader() As OleDbDataReader
-            Return New OleDbDataReader(Prepared().ExecuteReader())
+            Dim cmd As SqliteCommand = Prepared()
+            Return New OleDbDataReader(cmd.ExecuteReader(), cmd)
         End Function
     End Class
 
     Public Class OleDbDataReader
         Private ReadOnly mReader As SqliteDataReader
+        Private ReadOnly mCmd As SqliteCommand
         Private ReadOnly mNames() As String
         Private ReadOnly mOrdinals As New Dictionary(Of String, Integer)(StringComparer.OrdinalIgnoreCase)
 
         ''' <summary>Names columns as Jet does: SQLite's "NAME:1" goes back to NAME, and a name that appears twice becomes Table.Column.</summary>
-        Friend Sub New(ByVal reader As SqliteDataReader)
+        Friend Sub New(ByVal reader As SqliteDataReader, ByVal cmd As SqliteCommand)
             mReader = reader
+            mCmd = cmd
             ReDim mNames(reader.FieldCount - 1)
             Dim baseTables(reader.FieldCount - 1) As String
             Dim schema As DataTable = If(reader.FieldCount > 0, reader.GetSchemaTable(), Nothing)
@@ -166,6 +173,7 @@ Namespace Global.System.Data.OleDb
 
         Public Sub Close()
             mReader.Close()
+            mCmd.Dispose()
         End Sub
 
         Public Function GetName(ByVal i As Integer) As String
