@@ -3,7 +3,8 @@
 ' Jet behaviour the program relies on: the file named by "Data Source=" must exist, SELECT
 ' DISTINCTROW, Jet's "Table.Column" names for a column that appears twice in a result, names
 ' looked up ignoring case, schema rowsets with TABLE_NAME / COLUMN_NAME, readers on other
-' connections that don't block a commit, and a command whose transaction has ended runs outside it.
+' connections that don't block a commit, a command whose transaction has ended runs outside it, and
+' the soil list's rows in DC_MUD key order.
 Imports System.Text.RegularExpressions
 Imports Mono.Data.Sqlite
 
@@ -100,6 +101,8 @@ Namespace Global.System.Data.OleDb
             End Get
             Set(ByVal value As String)
                 mCmd.CommandText = Regex.Replace(value, "SELECT\s+DISTINCTROW\b", "SELECT DISTINCT", RegexOptions.IgnoreCase)
+                ' 土量一覧の検索（pGetDoryoSQLStringSel）は ORDER BY がない: Jet のように DC_MUD のキー順で返す
+                If value.StartsWith("SELECT DC_MUD.MUD_ID,HD_CARRY_CODE.CARRY_CONTENTS") Then mCmd.CommandText &= " ORDER BY DC_MUD.MUD_ID"
             End Set
         End Property
 
