@@ -553,7 +553,7 @@ Err_Renamed:
 	End Function
 	''' <summary>
 	''' Pastes data, indexed (column, row), into a copy of the template chosen by xlKubun, repeating
-	''' the template page as needed. iMaxRow is the row count used for paging. Returns True once the
+	''' the template page as needed. iMaxRow is the index of the last data row. Returns True once the
 	''' preview is reached, and False for an unknown kind.
 	''' </summary>
 	Private Function ExcelOut(ByRef data As Object, ByVal xlKubun As Short, ByVal iMaxRow As Integer) As Boolean
@@ -725,7 +725,7 @@ Err_Renamed:
 						sCyou = (iLoop - 1) * retu + iLoop_i
 						' Once the data runs out, the flag also ends the outer loop after this
 						' block is pasted, so no page break follows the last block.
-						If sCyou >= iMaxRow Then
+						If sCyou > iMaxRow Then
 							sClearFlag = True
 							Exit For
 						End If
