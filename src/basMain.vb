@@ -42,14 +42,14 @@ Module basMain
         Dim prcMe As Process = Process.GetCurrentProcess
         Dim strExe As String = IO.Path.GetFileName(GetType(basMain).Assembly.Location)
         For Each prc As Process In Process.GetProcesses
-            Dim strCmd As String = "/proc/" & prc.Id & "/cmdline"
-            If prc.Id = prcMe.Id Then
-            ElseIf prc.ProcessName = prcMe.ProcessName Then
-                Return True
-            ElseIf IO.File.Exists(strCmd) Then
-                Dim strArgs() As String = IO.File.ReadAllText(strCmd).Split(ChrW(0))
+            Try
+                If prc.Id = prcMe.Id Then Continue For
+                If prc.ProcessName = prcMe.ProcessName Then Return True
+                Dim strArgs() As String = IO.File.ReadAllText("/proc/" & prc.Id & "/cmdline").Split(ChrW(0))
                 If IO.Path.GetFileName(strArgs(0)).StartsWith("mono") AndAlso Array.Exists(strArgs, Function(a) IO.Path.GetFileName(a) = strExe) Then Return True
-            End If
+            Catch ex As Exception
+                '終了中のプロセス、/proc の無い環境は数えない
+            End Try
         Next
         Return False
     End Function
