@@ -404,9 +404,9 @@ mFillLastHanData_Err:
 
             If intCode > 0 Then
 
-                ' When the matching gusrTyoRiyuu entry has code 1, the reason combo is reset to
+                ' When the matching gusrTyoRiyouUmu entry has code 1, the reason combo is reset to
                 ' its first entry and locked. Any other code unlocks it.
-                If gusrTyoRiyuu(intCode).intCode = 1 Then
+                If gusrTyoRiyouUmu(intCode).intCode = 1 Then
 
                     cboRiyuu.Item(Index).SelectedIndex = 0
 
