@@ -472,9 +472,9 @@ mFillLastHanData_Err:
         If cboRiyuu.Item(Index).Text = "その他" Then
 
             txtSonota1(Index).Enabled = True
-            ' &H80000005 is the OLE system colour for the window background, so the enabled box
-            ' follows the system colour instead of the grey.
-            txtSonota1(Index).BackColor = System.Drawing.ColorTranslator.FromOle(&H80000005)
+            ' The enabled box takes the system window colour instead of the grey (Mono's FromOle
+            ' reads the OLE system colour &H80000005 as black).
+            txtSonota1(Index).BackColor = System.Drawing.SystemColors.Window
         Else
             txtSonota1(Index).Text = ""
             txtSonota1(Index).Enabled = False
@@ -512,7 +512,7 @@ mFillLastHanData_Err:
 
         If cboSaisyuu.Item(Index).Text = "その他" Then
             txtSonota2(Index).Enabled = True
-            txtSonota2(Index).BackColor = System.Drawing.ColorTranslator.FromOle(&H80000005)
+            txtSonota2(Index).BackColor = System.Drawing.SystemColors.Window
         Else
             txtSonota2(Index).Text = ""
             txtSonota2(Index).Enabled = False

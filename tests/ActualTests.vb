@@ -99,6 +99,7 @@ Public Class ActualTests
         Dim frm As frmZissekiTouroku = OpenProject(1)
         frm.cboRiyouUmu(0).SelectedIndex = 2
         frm.cboRiyuu(0).SelectedIndex = 5
+        Assert.Equal(Drawing.SystemColors.Window, frm.txtSonota1(0).BackColor)
         frm.cboSaisyuu(0).SelectedIndex = 1
         frm.cboSyobunUmu(0).SelectedIndex = 1
         frm.cboRiyouUmu(1).SelectedIndex = 1
