@@ -51,7 +51,7 @@ Friend Class frmHelp
 
         picSample.Image = Nothing
 
-        picSample.Image = System.Drawing.Image.FromFile(My.Application.Info.DirectoryPath & "\" & gstrHelpFName)
+        picSample.Image = System.Drawing.Image.FromFile(IO.Path.Combine(My.Application.Info.DirectoryPath, gstrHelpFName))
 
         ' The picture starts at the origin so that it lines up with both scrollbars at value 0.
         picSample.Top = 0

@@ -125,4 +125,18 @@ Public Class ActualTests
         frm.Close()
     End Sub
 
+    ' 土質区分ヘルプ: 土量欄のヘルプボタンで絵を開く（Sub Main と同じファイル名）
+    <Fact>
+    Public Sub HelpButtonShowsTheSoilPicture()
+        Dim frm As frmZissekiTouroku = OpenProject(1)
+        gstrHelpFName = "土質区分ヘルプ.jpg"
+        frm.stabZisseki.SelectedIndex = 1
+        Using boxes As New MsgBoxes()
+            frm.cmdHelp(0).PerformClick()
+            Assert.NotNull(Application.OpenForms.OfType(Of frmHelp).Single().picSample.Image)
+            Assert.Empty(boxes.Texts)
+        End Using
+        frm.Close()
+    End Sub
+
 End Class
