@@ -404,9 +404,9 @@ mFillLastHanData_Err:
 
             If intCode > 0 Then
 
-                ' When the matching gusrTyoRiyuu entry has code 1, the reason combo is reset to
+                ' When the matching gusrTyoRiyouUmu entry has code 1, the reason combo is reset to
                 ' its first entry and locked. Any other code unlocks it.
-                If gusrTyoRiyuu(intCode).intCode = 1 Then
+                If gusrTyoRiyouUmu(intCode).intCode = 1 Then
 
                     cboRiyuu.Item(Index).SelectedIndex = 0
 
@@ -472,9 +472,9 @@ mFillLastHanData_Err:
         If cboRiyuu.Item(Index).Text = "その他" Then
 
             txtSonota1(Index).Enabled = True
-            ' &H80000005 is the OLE system colour for the window background, so the enabled box
-            ' follows the system colour instead of the grey.
-            txtSonota1(Index).BackColor = System.Drawing.ColorTranslator.FromOle(&H80000005)
+            ' The enabled box takes the system window colour instead of the grey (Mono's FromOle
+            ' reads the OLE system colour &H80000005 as black).
+            txtSonota1(Index).BackColor = System.Drawing.SystemColors.Window
         Else
             txtSonota1(Index).Text = ""
             txtSonota1(Index).Enabled = False
@@ -512,7 +512,7 @@ mFillLastHanData_Err:
 
         If cboSaisyuu.Item(Index).Text = "その他" Then
             txtSonota2(Index).Enabled = True
-            txtSonota2(Index).BackColor = System.Drawing.ColorTranslator.FromOle(&H80000005)
+            txtSonota2(Index).BackColor = System.Drawing.SystemColors.Window
         Else
             txtSonota2(Index).Text = ""
             txtSonota2(Index).Enabled = False
