@@ -33,38 +33,32 @@ Public Class StartTests
 
     <Fact>
     Public Sub MainReachesTheMenuShowingTheCodeVersionAndExitEndsIt()
-        Dim strTitles() As String = Nothing
-        Dim blnOpen As Boolean
         Dim strDb As String = PutDatabaseBesideExe(TestDb.Open())
         Try
-            Assert.Empty(RunMain(Sub(frm)
-                                     strTitles = {frm.lblTitle2.Text, frm.lblTitle3.Text}
-                                     frm.cmdExit.PerformClick()
-                                     blnOpen = Application.OpenForms.OfType(Of frmMain).Any
-                                 End Sub))
+            ' 見出し2つ、終了後もメニューが開いているか、メッセージ
+            Dim lstSeen As List(Of String) = RunMain()
+            Assert.Equal(3, lstSeen.Count)
+            Assert.Matches("^Ver\.\d+\.\d+\.\d+$", lstSeen(0))
+            Assert.Equal("コードデータ：Ver.4", lstSeen(1))
+            Assert.Equal("False", lstSeen(2))
         Finally
-            gclsDB.DisconnectDatabase()
             IO.File.Delete(strDb)
         End Try
-        Assert.NotNull(strTitles)
-        Assert.Matches("^Ver\.\d+\.\d+\.\d+$", strTitles(0))
-        Assert.Equal("コードデータ：Ver.4", strTitles(1))
-        Assert.False(blnOpen)
         TestDb.Open()
     End Sub
 
     <Fact>
     Public Sub MainStopsWithoutTheDatabaseOrWithOldCodeData()
         ' データベースが無ければ最適化は警告、接続できずに止まる（空のファイルは作らない）
-        Assert.Equal({"DBの最適化に失敗しました。", "データベースに接続できません。"}, RunMain(Nothing).Skip(1))
-        Assert.False(IO.File.Exists(gstrDBName.Replace("\", "/")))
+        Assert.Equal({"DBの最適化に失敗しました。", "データベースに接続できません。"}, RunMain().Skip(1))
+        Assert.False(IO.File.Exists(IO.Path.Combine(IO.Path.GetDirectoryName(GetType(DBClass).Assembly.Location), pGetINI("PATH", "MDB", ""))))
 
         ' コードデータが Ver.4 より前なら取り込みを求めて止まる
         Dim strPath As String = TestDb.Open()
         gclsDB.ExecuteQuery("UPDATE DC_MASTER_IMPORT_HISTORY SET VERSION = 3")
         Dim strDb As String = PutDatabaseBesideExe(strPath)
         Try
-            Assert.Equal({"コードデータの取り込み処理を行ってください。"}, RunMain(Nothing))
+            Assert.Equal({"コードデータの取り込み処理を行ってください。"}, RunMain())
         Finally
             gclsDB.DisconnectDatabase()
             IO.File.Delete(strDb)
@@ -80,33 +74,41 @@ Public Class StartTests
         Return strTo
     End Function
 
-    ' Sub Main を別スレッドで動かし（その Application.Exit はスレッドのメッセージループを止めたままにする）、
-    ' メインメニューが出たら onMenu を呼ぶ。出たメッセージを返す。ほかの MudResearch や xunit が動いていて
-    ' 二重起動で止められたときは待ってやり直す。
-    Private Function RunMain(ByVal onMenu As Action(Of frmMain)) As List(Of String)
-        Dim lstTexts As List(Of String) = Nothing
+    ' Sub Main を別の AppDomain で動かす（その Application.Exit がこのドメインのフォームを止めないように）。
+    ' メインメニューが出たらその見出しを読んで終了を押す。見出しと終了後の状態、出たメッセージを返す。
+    ' ほかの MudResearch や xunit が動いていて二重起動で止められたときは待ってやり直す。
+    Private Function RunMain() As List(Of String)
+        Dim lstSeen As List(Of String) = Nothing
         For intTry As Integer = 1 To 10
-            Dim th As New Threading.Thread(
-                Sub()
-                    Using boxes As New MsgBoxes(), tmr As New Timer With {.Interval = 100}
-                        AddHandler tmr.Tick, Sub()
-                                                 Dim frm As frmMain = Application.OpenForms.OfType(Of frmMain).FirstOrDefault
-                                                 If frm Is Nothing OrElse Not frm.Visible Then Exit Sub
-                                                 tmr.Stop()
-                                                 onMenu(frm)
-                                             End Sub
-                        tmr.Start()
-                        basMain.Main()
-                        lstTexts = boxes.Texts
-                    End Using
-                End Sub)
-            th.SetApartmentState(Threading.ApartmentState.STA)
-            th.Start()
-            Assert.True(th.Join(60000))
-            If Not lstTexts.SequenceEqual({"既に起動されています｡"}) Then Exit For
+            Dim dom As AppDomain = AppDomain.CreateDomain("Main", Nothing, AppDomain.CurrentDomain.SetupInformation)
+            Try
+                dom.DoCallBack(AddressOf MainInDomain)
+                lstSeen = New List(Of String)(CType(dom.GetData("seen"), String()))
+            Finally
+                AppDomain.Unload(dom)
+            End Try
+            If Not lstSeen.SequenceEqual({"既に起動されています｡"}) Then Exit For
             Threading.Thread.Sleep(3000)
         Next
-        Return lstTexts
+        Return lstSeen
     End Function
+
+    Private Shared Sub MainInDomain()
+        Dim lstSeen As New List(Of String)
+        Using boxes As New MsgBoxes(), tmr As New Timer With {.Interval = 100}
+            AddHandler tmr.Tick, Sub()
+                                     Dim frm As frmMain = Application.OpenForms.OfType(Of frmMain).FirstOrDefault
+                                     If frm Is Nothing OrElse Not frm.Visible Then Exit Sub
+                                     tmr.Stop()
+                                     lstSeen.AddRange({frm.lblTitle2.Text, frm.lblTitle3.Text})
+                                     frm.cmdExit.PerformClick()
+                                     lstSeen.Add(CStr(Application.OpenForms.OfType(Of frmMain).Any))
+                                 End Sub
+            tmr.Start()
+            basMain.Main()
+            lstSeen.AddRange(boxes.Texts)
+        End Using
+        AppDomain.CurrentDomain.SetData("seen", lstSeen.ToArray())
+    End Sub
 
 End Class
