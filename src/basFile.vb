@@ -71,9 +71,9 @@ TAG_pDriveReadyCheck_ERROR:
 
         stkFInfo = New FileInfo(strFullPath)
 
-        ' The folder keeps its trailing backslash, so "C:\data\a.txt" gives folder "C:\data\" and
-        ' file "a.txt". A path with no backslash exits with 0.
-        intPos = InStrRev(strFullPath, "\")
+        ' The folder keeps its trailing separator (\ or /), so "C:\data\a.txt" gives folder "C:\data\"
+        ' and file "a.txt", "/data/a.txt" gives "/data/" and "a.txt". A path with no separator exits with 0.
+        intPos = InStrRev(Replace(strFullPath, "/", "\"), "\")
         If intPos > 0 Then
             strFolder = Left(strFullPath, intPos)
             strFile = Right(strFullPath, Len(strFullPath) - intPos)

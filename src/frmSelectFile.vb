@@ -722,9 +722,10 @@ ErrorHandler:
 			Exit Function
 		End If
 		
-		' The folder keeps its trailing backslash so that folder & file rebuilds the path:
-		' C:\data\a.csv gives C:\data\ and a.csv. A bare name with no backslash is rejected below.
-		bytRet = InStrRev(strBuff, "\")
+		' The folder keeps its trailing separator (\ or /) so that folder & file rebuilds the path:
+		' C:\data\a.csv gives C:\data\ and a.csv, /data/a.csv gives /data/ and a.csv. A bare name
+		' with no separator is rejected below.
+		bytRet = InStrRev(Replace(strBuff, "/", "\"), "\")
 		Dim strFolder As String
 		Dim strFile As String
 		
