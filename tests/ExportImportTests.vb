@@ -4,7 +4,7 @@ Public Class ExportImportTests
     Private Const OK As DialogResult = DialogResult.OK
     Private Shared ReadOnly Forms As Global.MudResearch.My.MyProject.MyForms = Global.MudResearch.My.MyProject.Forms
 
-    ' 予定（ランク1）の工事1件と土量 rintMuds 行を登録し、出力対象に選ぶ（frmKouziChkList の選択結果と同じ形）
+    ' 予定（ランク1）の工事1件と土量 intMuds 行を登録し、出力対象に選ぶ（frmKouziChkList の選択結果と同じ形）
     Private Shared Sub AddProject(ByVal strEntry As String, ByVal intID As Integer, ByVal intMuds As Integer)
         Assert.Equal(CShort(-1), gclsDB.ExecuteQuery("INSERT INTO DC_CONSTRUCTION (C_DAIB,C_CHUB,C_SYOB,C_SAIB,ENTRY_DATE,SURVEY_RANK,CONSTRUCTION_ID," &
             "TEL_NO,CHARGE_AREA,INFORMATION_RANK,CONSTRUCTION_KIND_CODE,CONSTRUCTION_NAME,AREA_CODE,ADDRESS_JISCODE1,ADDRESS_JISCODE2," &
