@@ -3,71 +3,38 @@
 ' GetKeyState. Same names and argument forms as the callers use; window handles come in as
 ' Handle.ToInt32.
 Imports System.IO
-Imports System.Text
 
 Module Win32
 
     ''' <summary>
     ''' Reads lpKeyName in [lpApplicationName] of the INI file lpFileName ("\" read as "/"; names match
-    ''' in any case). The value, trimmed and without one pair of enclosing quotes, or lpDefault (less
-    ''' trailing blanks) when the file, section or key is missing, is written to the start of
-    ''' lpReturnedString followed by a NUL, cut to nSize - 1 characters. Returns the characters copied.
+    ''' in any case), or lpDefault when it is missing, into the start of lpReturnedString followed by a
+    ''' NUL, cut to nSize - 1 characters. Returns the characters copied.
     ''' </summary>
     Public Function GetPrivateProfileString(ByVal lpApplicationName As String, ByVal lpKeyName As String, ByVal lpDefault As String, ByRef lpReturnedString As String, ByVal nSize As Integer, ByVal lpFileName As String) As Integer
 
         Dim strValue As String = Nothing
+        Dim blnInSection As Boolean = False
+        Dim strPath As String = lpFileName.Replace("\"c, "/"c)
 
-        If nSize <= 0 Then Return 0
-
-        Dim strPath As String = If(lpFileName, "").Replace("\"c, "/"c)
-        If lpApplicationName IsNot Nothing AndAlso lpKeyName IsNot Nothing AndAlso File.Exists(strPath) Then
-            Dim blnInSection As Boolean = False
-            For Each strLine As String In ReadIniLines(strPath)
+        If File.Exists(strPath) Then
+            For Each strLine As String In File.ReadAllLines(strPath)
                 Dim s As String = strLine.Trim()
                 If s.StartsWith("[") Then
-                    ' 最初に一致したセクションのみ探す
-                    If blnInSection Then Exit For
-                    Dim intEnd As Integer = s.IndexOf("]"c)
-                    Dim strSec As String = If(intEnd > 0, s.Substring(1, intEnd - 1), s.Substring(1))
-                    blnInSection = String.Equals(strSec.Trim(), lpApplicationName.Trim(), StringComparison.OrdinalIgnoreCase)
-                ElseIf blnInSection AndAlso Not s.StartsWith(";") Then
-                    Dim intEq As Integer = s.IndexOf("="c)
-                    If intEq > 0 AndAlso String.Equals(s.Substring(0, intEq).Trim(), lpKeyName.Trim(), StringComparison.OrdinalIgnoreCase) Then
-                        strValue = s.Substring(intEq + 1).Trim()
-                        If strValue.Length >= 2 AndAlso (strValue(0) = """"c OrElse strValue(0) = "'"c) AndAlso strValue(strValue.Length - 1) = strValue(0) Then
-                            strValue = strValue.Substring(1, strValue.Length - 2)
-                        End If
-                        Exit For
-                    End If
+                    blnInSection = String.Equals(s.Trim("["c, "]"c).Trim(), lpApplicationName, StringComparison.OrdinalIgnoreCase)
+                ElseIf blnInSection AndAlso s.Contains("=") AndAlso String.Equals(s.Split("="c)(0).Trim(), lpKeyName, StringComparison.OrdinalIgnoreCase) Then
+                    strValue = s.Substring(s.IndexOf("="c) + 1).Trim()
+                    Exit For
                 End If
             Next
         End If
+        If strValue Is Nothing Then strValue = lpDefault
 
-        If strValue Is Nothing Then strValue = If(lpDefault, "").TrimEnd(" "c)
-
-        ' バッファ先頭に値とNULを書き込み、残りは元のまま
+        ' バッファ先頭に値とNULを書き込む
         Dim intLen As Integer = Math.Min(strValue.Length, nSize - 1)
-        Dim strBuf As String = strValue.Substring(0, intLen) & vbNullChar
-        If lpReturnedString IsNot Nothing AndAlso lpReturnedString.Length > strBuf.Length Then
-            strBuf &= lpReturnedString.Substring(strBuf.Length)
-        End If
-        lpReturnedString = strBuf
-
+        lpReturnedString = strValue.Substring(0, intLen) & vbNullChar & Mid(lpReturnedString, intLen + 2)
         Return intLen
 
-    End Function
-
-    ' UTF-8 として読めなければ ANSI (Shift_JIS) として読む
-    Private Function ReadIniLines(ByVal strPath As String) As String()
-        Dim bytData As Byte() = File.ReadAllBytes(strPath)
-        Dim strText As String
-        Try
-            strText = New UTF8Encoding(False, True).GetString(bytData)
-        Catch ex As DecoderFallbackException
-            strText = Encoding.GetEncoding("Shift_JIS").GetString(bytData)
-        End Try
-        If strText.Length > 0 AndAlso strText(0) = ChrW(&HFEFF) Then strText = strText.Substring(1)
-        Return strText.Split(New String() {vbCrLf, vbLf, vbCr}, StringSplitOptions.None)
     End Function
 
     ''' <summary>Fills the structure with the local wall-clock time (wDayOfWeek 0 = Sunday).</summary>
