@@ -134,7 +134,7 @@ Module basCheckInput
             rstrBuff = Replace(rstrBuff, "'", "’")
         End If
         If InStr(rstrBuff, Chr(34)) > 0 Then
-            rstrBuff = Replace(rstrBuff, Chr(34), Chr(-32408))
+            rstrBuff = Replace(rstrBuff, Chr(34), ChrW(&H201D)) '”（Shift_JIS &H8168）。Chr(-32408) は ANSI コードページが Shift_JIS でないと使えない
         End If
 
         iByteLen = VBStrings.LenB(rstrBuff)

@@ -18,10 +18,10 @@ Public Class CheckInputTests
     End Sub
 
     <Fact>
-    Public Sub ZenkakuTurnsYenAndQuoteIntoFullWidth()
-        Dim strText As String = "工事\'"
+    Public Sub ZenkakuTurnsYenAndQuotesIntoFullWidth()
+        Dim strText As String = "工事\'"""
         Assert.Equal(CShort(True), pChkZenkaku(strText))
-        Assert.Equal("工事￥’", strText)
+        Assert.Equal("工事￥’" & ChrW(&H201D), strText)
     End Sub
 
 End Class
