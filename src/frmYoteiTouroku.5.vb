@@ -466,7 +466,7 @@ mGetInpDoryoData_Err:
 		'細（combo)をセット
 		st = pGetCmbHatyuSai(rusrDefKikan1, rusrDefKikan2, rusrDefKikan3, musrKikanSai)
 		If (st = -1) Then
-			Call mSetCombHatyuSai()
+			Call mSetComboBox_Table(cboHatyuSai, UBound(musrKikanSai) + 1, musrKikanSai)
 			st = pGetHairetuNo2(rusrDefKikan4, musrKikanSai)
 			If (st <> -1) Then
 				cboHatyuSai.SelectedIndex = st
