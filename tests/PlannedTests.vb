@@ -68,6 +68,7 @@ Public Class PlannedTests
         Using boxes As New MsgBoxes(DialogResult.OK)
             Dim frm As frmYoteiTouroku = NewPlan()
             Assert.Equal("国土交通省", frm.cboHatyuDai.Text)      ' [KIKAN_CODE] preselected
+            Assert.IsType(Of DataRowView)(frm.cboHatyuSai.SelectedItem) ' 細分類 bound by columns, as when picked by hand
             Assert.Equal("533946", frm.txtMesh.Text)
             frm.cmdKanryo.PerformClick()
             Assert.Equal({"搬出1件、搬入1件で登録します。よろしいですか？", "登録が完了しました。"}, boxes.Texts)
