@@ -7,9 +7,7 @@ Public Class DuplicateRestoreTests
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        For Each frm As Form In Application.OpenForms.Cast(Of Form).ToArray()
-            frm.Dispose()
-        Next
+        CloseForms()
     End Sub
 
     ''' <summary>工事を1件登録する。既定値どうしは通常・厳・緩のすべてで重複する。</summary>

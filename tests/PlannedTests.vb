@@ -58,9 +58,7 @@ Public Class PlannedTests
     End Function
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        For Each frm As Form In Application.OpenForms.Cast(Of Form).ToArray()
-            frm.Dispose()
-        Next
+        CloseForms()
     End Sub
 
     <Fact>

@@ -23,6 +23,13 @@ Public Module TestDb
         Return strPath
     End Function
 
+    ''' <summary>Disposes every form a test left open.</summary>
+    Public Sub CloseForms()
+        For Each frm As Form In Application.OpenForms.Cast(Of Form).ToArray()
+            frm.Dispose()
+        Next
+    End Sub
+
     ''' <summary>Runs a query on the test database and returns the first column of the first row.</summary>
     Public Function Scalar(ByVal strSQL As String) As Object
         Return gclsDB.GetItem(strSQL)
