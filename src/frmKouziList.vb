@@ -469,6 +469,7 @@ Friend Class frmKouziList
         ' hand-off to the next form apart from a plain close.
         If UnloadMode = System.Windows.Forms.CloseReason.UserClosing Then
             Call mReturn(blnUnLoad)
+            blnUnLoad = False
         End If
         eventArgs.Cancel = Cancel
     End Sub

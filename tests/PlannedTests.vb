@@ -101,7 +101,7 @@ Public Class PlannedTests
         gintYoteiSel = 0
         Dim frm As New frmYoteiTouroku
         frm.Show()
-        Using boxes As New MsgBoxes(), dlg As New Dialogs(AddressOf PickFirst)
+        Using boxes As New MsgBoxes(), dlg As New Dialogs(Sub(f) PickRow(f, 0))
             frm.cmdCopy.PerformClick()
         End Using
         Assert.Equal("国道１号線改良工事", frm.txtKouziName.Text)
@@ -140,6 +140,20 @@ Public Class PlannedTests
     End Sub
 
     <Fact>
+    Public Sub ListReturnsToSearchAfterUpdateAndDelete()
+        Register()
+        Register()
+        Using boxes As New MsgBoxes(), dlg As New Dialogs(Sub(f) PickRow(f, 1))
+            OpenForUpdate().cmdKanryo.PerformClick()      ' update, then the next project from the list
+            Dim frm As frmYoteiTouroku = Application.OpenForms.OfType(Of frmYoteiTouroku).Single()
+            frm.chkDel.CheckState = CheckState.Checked
+            frm.cmdKanryo.PerformClick()
+        End Using
+        MudResearch.My.MyProject.Forms.frmKouziList.cmdReturn.PerformClick()
+        Assert.True(Application.OpenForms.OfType(Of frmKensaku).Single().Visible)
+    End Sub
+
+    <Fact>
     Public Sub DeleteWarnsWhenActualResultsExist()
         Register()
         ' 実績: the same project with SURVEY_RANK 2
@@ -167,11 +181,11 @@ Public Class PlannedTests
         Assert.NotNull(hlp.picSample.Image)
     End Sub
 
-    Private Shared Sub PickFirst(ByVal frm As Form)
+    Private Shared Sub PickRow(ByVal frm As Form, ByVal intRow As Integer)
         If TypeOf frm Is frmKensaku Then
             DirectCast(frm, frmKensaku).cmdKakutei.PerformClick()
         ElseIf TypeOf frm Is frmKouziList Then
-            DirectCast(frm, frmKouziList).gridView.Rows(0).Selected = True
+            DirectCast(frm, frmKouziList).gridView.Rows(intRow).Selected = True
             DirectCast(frm, frmKouziList).cmdKakutei.PerformClick()
         End If
     End Sub
