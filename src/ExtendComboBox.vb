@@ -37,7 +37,9 @@ Public Class ExtendComboBox
             For i As Integer = 0 To _itemCount - 1
                 ' Needs _cmb.Parent to be set. StrDup(0, "#") is empty and measures 0 wide, which
                 ' is what hides a column.
-                _width(i) = _cmb.Parent.CreateGraphics.MeasureString(StrDup(colsize(i), "#"), _cmb.Font)
+                Using g As Graphics = _cmb.Parent.CreateGraphics
+                    _width(i) = g.MeasureString(StrDup(colsize(i), "#"), _cmb.Font)
+                End Using
                 If _width(i).Width <> 0 Then
                     ' Adds 2 pixels on each side. A measured 30.5 becomes 34.5.
                     _width(i).Width += CSng(COLUMN_MARGIN * 2)
@@ -76,15 +78,15 @@ Public Class ExtendComboBox
             If _cmb.Enabled = True Then
                 '選択されているか調べる
                 If (e.State And DrawItemState.Selected) <> 0 Then
-                    e.Graphics.FillRectangle(New SolidBrush( _
-                        SystemColors.Highlight), rect1)
+                    e.Graphics.FillRectangle( _
+                        SystemBrushes.Highlight, rect1)
                 Else
-                    e.Graphics.FillRectangle(New SolidBrush( _
-                        SystemColors.Window), rect1)
+                    e.Graphics.FillRectangle( _
+                        SystemBrushes.Window, rect1)
                 End If
             Else '使用不可
-                e.Graphics.FillRectangle(New SolidBrush( _
-                       SystemColors.Control), rect1)
+                e.Graphics.FillRectangle( _
+                       SystemBrushes.Control, rect1)
             End If
 
             ' Index -1 is the edit area with no selection, so only the background is drawn.
@@ -108,22 +110,23 @@ Public Class ExtendComboBox
 
                         If (e.State And DrawItemState.Selected) <> 0 Then
                             e.Graphics.DrawString(strItem, _
-                                e.Font, New SolidBrush( _
-                                SystemColors.HighlightText), rect.X, rect.Y)
+                                e.Font, _
+                                SystemBrushes.HighlightText, rect.X, rect.Y)
                         Else
-                            e.Graphics.DrawString(strItem, _
-                                e.Font, New SolidBrush( _
-                                _cmb.ForeColor), rect.X, rect.Y)
+                            Using br As New SolidBrush(_cmb.ForeColor)
+                                e.Graphics.DrawString(strItem, _
+                                    e.Font, br, rect.X, rect.Y)
+                            End Using
                         End If
 
                         'カラム区切り
-                        e.Graphics.DrawLine(New Pen(SystemColors.ControlDark), itemx(i), e.Bounds.Top, itemx(i), e.Bounds.Bottom)
+                        e.Graphics.DrawLine(SystemPens.ControlDark, itemx(i), e.Bounds.Top, itemx(i), e.Bounds.Bottom)
                     End If
 
                 Next
             Else
                 e.Graphics.DrawString("", e.Font, _
-                    New SolidBrush(SystemColors.ControlText), rect1.X, rect1.Y)
+                    SystemBrushes.ControlText, rect1.X, rect1.Y)
             End If
         Catch ex As System.Exception
             _errmsg = ex.Message
