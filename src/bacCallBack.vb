@@ -6,7 +6,7 @@ Module bacCallBack
 
     Public Declare Function CallWindowProc Lib "user32" Alias "CallWindowProcA" _
     (ByVal lpPrevWndFunc As Int32, ByVal hwnd As Int32, ByVal Msg As Int32, _
-    ByVal wParam As Int32, ByRef lParam As Int32) As Int32
+    ByVal wParam As Int32, ByVal lParam As Int32) As Int32
 
     Public Declare Function GetWindowLong Lib "user32" Alias "GetWindowLongA" _
     (ByVal hwnd As Int32, ByVal nIndex As Int32) As Int32
