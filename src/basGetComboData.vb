@@ -361,12 +361,12 @@ Module basGetComboData
             If Not (item Is Nothing) Then
                 rusrSekouZahyo.strMesh = gclsDB.GetByString(item(0))
                 If IsDBNull(item(1)) Then
-                    rusrSekouZahyo.strMesh = ""
+                    rusrSekouZahyo.strIdo = ""
                 Else
                     rusrSekouZahyo.strIdo = gclsDB.GetByString(item(1))
                 End If
                 If IsDBNull(item(2)) Then
-                    rusrSekouZahyo.strMesh = ""
+                    rusrSekouZahyo.strKeido = ""
                 Else
                     rusrSekouZahyo.strKeido = gclsDB.GetByString(item(2))
                 End If
