@@ -54,6 +54,9 @@ Module basInit
 
         'データべースファイルの再構築
         wRtn = CompactDatabase(rstrFileName, wStrDataPath)
+        If wRtn <> FUNCTION_TRUE Then
+            GoTo AbendHandler
+        End If
 
         '元ファイルの削除
         If pFileExistsCheck(rstrFileName) Then
@@ -64,7 +67,10 @@ Module basInit
 
         '一時ファイルの複製
         If Not pFileCopy(wStrDataPath, rstrFileName) Then
-
+            '元ファイル削除済みのため一時ファイルは残す
+            Cursor.Current = Cursors.Default
+            pFitDataBase = FUNCTION_FALSE
+            Exit Function
         Else
             '再構築用一時ファイルが存在する場合は削除
             If pFileExistsCheck(wStrDataPath) Then

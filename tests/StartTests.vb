@@ -29,6 +29,15 @@ Public Class StartTests
         Assert.Equal(strCount, TestDb.Scalar("SELECT COUNT(*) FROM HD_MUD_KIND_CODE"))
         Assert.Equal("0", TestDb.Scalar("SELECT COUNT(*) FROM HD_UNREAL_REASON_CODE WHERE UNREAL_REASON_CODE = 1"))
         Assert.Equal(CShort(-1), pGetCombData())
+
+        ' 最適化できないファイルは消さずに残す
+        gclsDB.DisconnectDatabase()
+        IO.File.WriteAllText(strPath, "not a database")
+        Using boxes As New MsgBoxes()
+            Assert.Equal(CShort(0), pFitDataBase(strPath))
+        End Using
+        Assert.Equal("not a database", IO.File.ReadAllText(strPath))
+        TestDb.Open()
     End Sub
 
     <Fact>
