@@ -43,6 +43,9 @@ Module basLongCombo
 	''' Index passed to SetWindowLong to replace or restore a window procedure.
 	''' </summary>
 	Public Const GWL_WNDPROC As Short = (-4s)
+	Private Delegate Function WndProcDelegate(ByVal hWnd As Integer, ByVal uMsg As Integer, ByVal wParam As Integer, ByVal lParam As Integer) As Integer
+	Private Declare Function SetWindowLongProc Lib "user32" Alias "SetWindowLongA" (ByVal hwnd As Integer, ByVal nIndex As Integer, ByVal dwNewlong As WndProcDelegate) As Integer
+	Private mWndProc As WndProcDelegate = AddressOf WindowProc1
 
 	' ---------------------------------------------------------------------------
 	'   ComboShx用ApiTecの関数
@@ -165,7 +168,7 @@ Module basLongCombo
 
             End If
 
-        ElseIf uMsg = WM_KEYDOWN Then
+        ElseIf uMsg = WM_KEYDOWN And (wParam = VK_DOWN Or wParam = VK_UP Or wParam = VK_RETURN) Then
 
             If wParam = VK_DOWN Or wParam = VK_UP Or wParam = VK_RETURN Then
 
@@ -247,6 +250,7 @@ Module basLongCombo
             mcboDsps(mcboCount).cboDmy = pcboDmy
             mcboDsps(mcboCount).picDmy = ppicDmy
             mcboDsps(mcboCount).lblDmy = plblDmy
+            mcboDsps(mcboCount).oad1 = SetWindowLongProc(pcboDsp.Handle.ToInt32, GWL_WNDPROC, mWndProc)
 
             ' Lists start with only the unused slot 0, so UBound = 0 means "no items yet".
             ReDim Preserve mcboDsps(mcboCount).strCboList(0)
@@ -521,21 +525,21 @@ Module basLongCombo
         ' late-bound and need Option Strict Off.
         Do While TypeOf pobjParent Is System.Windows.Forms.Form = False
 
-            pobjParent = pobjParent.Container
+            pobjParent = pobjParent.Parent
 
             If pobjParent Is mcboDsps(lngIndex).cboDmy.Parent Then
                 Exit Do
             End If
 
-            lngScrTop = lngScrTop + pobjParent.Top
-            lngScrLeft = lngScrLeft + pobjParent.Left
+            lngScrTop = lngScrTop + VB6.PixelsToTwipsY(pobjParent.Top)
+            lngScrLeft = lngScrLeft + VB6.PixelsToTwipsX(pobjParent.Left)
         Loop
 
         '最上位Formに出ない場合
         Do While TypeOf pobjParent Is System.Windows.Forms.Form = False
 
 
-            pobjParent = pobjParent.Container
+            pobjParent = pobjParent.Parent
         Loop
 
         mcboDsps(lngIndex).picDmy.Top = VB6.TwipsToPixelsY(lngScrTop)
