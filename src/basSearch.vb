@@ -391,9 +391,8 @@ Module basSearch
         ' 変数定義
         Dim rdoRow1 As OleDbDataReader = Nothing
         Dim strSQL As String
-        ' An existing ID above 32767 overflows in CShort, which jumps to L0 and returns -1. An ID
-        ' of 0 or below is treated as not found.
-        Dim intId As Short = 0
+        ' An ID of 0 or below is treated as not found.
+        Dim intId As Integer = 0
 
         'データベースの構築(CONSTRUCTION_ID)
         strSQL = ""
@@ -408,7 +407,7 @@ Module basSearch
 
         ' Only the first matching row is read when keys repeat.
         If rdoRow1.Read Then
-            intId = CShort(rdoRow1.Item(0))
+            intId = CInt(rdoRow1.Item(0))
         End If
 
         rdoRow1.Close()
@@ -441,6 +440,7 @@ Module basSearch
         Exit Function
 
 L0:
+        If Not rdoRow1 Is Nothing Then rdoRow1.Close()
         pSearchKouziIDFOut = -1
     End Function
 
