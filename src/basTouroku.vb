@@ -232,6 +232,10 @@ Module basTouroku
 		
 pGetDoryoData_Err: 
 		
+		If Not Rs Is Nothing AndAlso Not Rs.IsClosed Then
+			Rs.Close()
+		End If
+		Rs = Nothing
 		Exit Function
 		
 	End Function

@@ -174,6 +174,12 @@ Namespace Global.System.Data.OleDb
             Return mReader.Read()
         End Function
 
+        Public ReadOnly Property IsClosed As Boolean
+            Get
+                Return mReader.IsClosed
+            End Get
+        End Property
+
         Public Sub Close()
             mReader.Close()
             mCmd.Dispose()
