@@ -10,6 +10,8 @@ Friend Class frmHelp
 	Private mblnDrag As Boolean
 	Private mlngStX As Integer
 	Private mlngStY As Integer
+	Private mcurHandP As System.Windows.Forms.Cursor
+	Private mcurHandG As System.Windows.Forms.Cursor
 	
 	
 	
@@ -24,6 +26,7 @@ Friend Class frmHelp
         Else
             VScroll1.Value = newScrollValue
         End If
+        VScroll1_Change(VScroll1.Value)
     End Sub
 
 
@@ -37,6 +40,7 @@ Friend Class frmHelp
         Else
             VScroll1.Value = VScroll1.Value - VScroll1.SmallChange
         End If
+        VScroll1_Change(VScroll1.Value)
     End Sub
 	
 	
@@ -46,7 +50,7 @@ Friend Class frmHelp
 	End Sub
 	
 	Private Sub frmHelp_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
-        Dim lngBack As Short
+        Dim lngBack As Integer
 
 
         picSample.Image = Nothing
@@ -81,10 +85,20 @@ Friend Class frmHelp
         Else
             HScroll1.Maximum = 0 + HScroll1.LargeChange - 1
         End If
-        picSample.Cursor = New System.Windows.Forms.Cursor(My.Application.Info.DirectoryPath & "\" & MC_HAND_P)
+        mcurHandP = New System.Windows.Forms.Cursor(My.Application.Info.DirectoryPath & "\" & MC_HAND_P)
+        mcurHandG = New System.Windows.Forms.Cursor(My.Application.Info.DirectoryPath & "\" & MC_HAND_G)
+        picSample.Cursor = mcurHandP
     End Sub
 	
 	Private Sub frmHelp_FormClosed(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+        Dim imgOld As System.Drawing.Image = picSample.Image
+        picSample.Image = Nothing
+        If imgOld IsNot Nothing Then imgOld.Dispose()
+        picSample.Cursor = System.Windows.Forms.Cursors.Default
+        If mcurHandP IsNot Nothing Then mcurHandP.Dispose()
+        If mcurHandG IsNot Nothing Then mcurHandG.Dispose()
+        mcurHandP = Nothing
+        mcurHandG = Nothing
 	End Sub
 	
 	Private Sub HScroll1_Change(ByVal newScrollValue As Integer)
@@ -102,7 +116,7 @@ Friend Class frmHelp
         ' fixed in picture coordinates and is not updated while moving.
         mlngStX = X
         mlngStY = Y
-        picSample.Cursor = New System.Windows.Forms.Cursor(My.Application.Info.DirectoryPath & "\" & MC_HAND_G)
+        picSample.Cursor = mcurHandG
     End Sub
 
 
@@ -152,7 +166,7 @@ Friend Class frmHelp
         Dim X As Single = VB6.PixelsToTwipsX(eventArgs.X)
         Dim Y As Single = VB6.PixelsToTwipsY(eventArgs.Y)
         mblnDrag = False
-        picSample.Cursor = New System.Windows.Forms.Cursor(My.Application.Info.DirectoryPath & "\" & MC_HAND_P)
+        picSample.Cursor = mcurHandP
     End Sub
 
     Private Sub VScroll1_Change(ByVal newScrollValue As Integer)
