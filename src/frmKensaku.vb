@@ -499,8 +499,8 @@ Friend Class frmKensaku
             gusrKensakuInfo.lngDoryoMax = -1
         End If
 
-        mSetKensakuJouken = True
         mSetKensakuJouken = False
+        mSetKensakuJouken = True
 
     End Function
 
