@@ -482,7 +482,7 @@ ER2:
             If intChildCount = 2 Then
                 intDelFlg = CInt(rstDataSet2.Rows(intChildRec).Item("DELETE_FLAG"))
                 intChildRec = intChildRec + 1
-                intDelFlg = CInt(rstDataSet2.Rows(intChildRec).Item("DELETE_FLAG"))
+                intDelFalse = CInt(rstDataSet2.Rows(intChildRec).Item("DELETE_FLAG"))
             End If
 
             If intChildCount > 0 Then
@@ -525,7 +525,7 @@ ER2:
                                 mgrdKouziData(4, lngGridRow) = "削除工事"
                             End If
                         Else
-                            mgrdKouziData(4, lngGridRow) = "○"
+                            mgrdKouziData(3, lngGridRow) = "○"
                             mgrdKouziData(4, lngGridRow) = "―"  '20030715
                         End If
                     End If
@@ -565,7 +565,7 @@ ER2:
             For intColumn = 2 To intColCount
                 gridView(intColumn - 1, intRow - 1).Value = mgrdKouziData(intColumn, intRow)
 
-                If intColumn = 2 Or intColumn = 3 Then
+                If intColumn = 3 Or intColumn = 4 Then
                     If mgrdKouziData(intColumn, intRow) = "削除工事" Then
                         gridView(intColumn - 1, intRow - 1).Style.ForeColor = System.Drawing.Color.Blue
                     Else
@@ -589,6 +589,7 @@ ER2:
         Exit Function
 
 ErrHandler:
+        Call pPutErrMsg("工事情報の取得に失敗しました。" & vbCrLf & Err.Description, 0, "公共工事土量調査入力システム")
         mGetDBDataHukugen = 0
         Exit Function
     End Function
@@ -819,6 +820,7 @@ ErrHandler:
         Exit Function
 
 ErrHandler:
+        Call pPutErrMsg("工事情報の取得に失敗しました。" & vbCrLf & Err.Description, 0, "公共工事土量調査入力システム")
         mGetDBData = 0
         Exit Function
     End Function
@@ -1029,6 +1031,7 @@ ErrHandler:
         Exit Function
 
 ErrHandler:
+        Call pPutErrMsg("工事情報の取得に失敗しました。" & vbCrLf & Err.Description, 0, "公共工事土量調査入力システム")
         mGetDBDataFOut = 0
         Exit Function
     End Function
@@ -1064,9 +1067,8 @@ ErrHandler:
             If gridView(0, intRet).ReadOnly = False And gridView(0, intRet).Value = True Then
                 lngSucKey = lngSucKey + 1
                 ReDim Preserve gusrSelKouziChk(lngSucKey)
-                ' CShort limits the work ID to the Short range, up to 32767; a larger ID raises an
-                ' overflow.
-                gusrSelKouziChk(lngSucKey).lngKouziID = CShort(gridView(1, intRet).Value)
+                ' The work ID is read as a Long, so IDs above the Short range are kept.
+                gusrSelKouziChk(lngSucKey).lngKouziID = CLng(gridView(1, intRet).Value)
                 gusrSelKouziChk(lngSucKey).strHatyuDai = gridView(8, intRet).Value
                 gusrSelKouziChk(lngSucKey).strHatyuTyu = gridView(9, intRet).Value
                 gusrSelKouziChk(lngSucKey).strHatyuSyo = gridView(10, intRet).Value

@@ -109,6 +109,20 @@ Public Class DuplicateRestoreTests
                           "2件の削除データを復元しました。"}, boxes.Texts)
         End Using
         Assert.Equal({0, 0, 0, 1}, {DelFlag(1, 1), DelFlag(2, 1), DelFlag(2, 2), DelFlag(3, 1)})
+
+        ' 工事IDが Short の範囲（32767）を超えていても復元できる
+        Kouji(40000, 1, del:=1)
+        Using boxes As New MsgBoxes(DialogResult.OK, DialogResult.OK)
+            Dim touroku As New frmTouroku
+            touroku.Show()
+            touroku.cmdHukugen.PerformClick()
+            OpenForm(Of frmKensaku).cmdKakutei.PerformClick()
+            Dim list As frmKouziChkList = OpenForm(Of frmKouziChkList)()
+            Assert.Equal("3,40000", ListedIds(list.gridView))
+            list.gridView(0, 1).Value = True
+            list.cmdKakutei.PerformClick()
+        End Using
+        Assert.Equal(0, DelFlag(40000, 1))
     End Sub
 
 End Class
