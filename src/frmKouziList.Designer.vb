@@ -242,7 +242,7 @@ Partial Class frmKouziList
         'Column7
         '
         DataGridViewCellStyle4.Font = New System.Drawing.Font("ＭＳ ゴシック", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
-        DataGridViewCellStyle4.NullValue = "ああああああああああ"
+        DataGridViewCellStyle4.NullValue = ""
         Me.Column7.DefaultCellStyle = DataGridViewCellStyle4
         Me.Column7.HeaderText = "施工場所"
         Me.Column7.Name = "Column7"
