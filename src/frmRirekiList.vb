@@ -82,6 +82,9 @@ Friend Class frmRirekiList
 
         'データ領域表示
         retReadData = mGetDBData()
+        If retReadData <> -1 Then
+            MsgBox("取り込み履歴の読み込みに失敗しました。", MsgBoxStyle.Exclamation, "公共工事土量調査入力システム")
+        End If
     End Sub
 
     '-------------------------------------------------------------------------------
@@ -152,7 +155,7 @@ Friend Class frmRirekiList
         Exit Function
 
 ' Any error, such as a DBNull in a column assigned to a String, returns 0 and leaves rows filled
-' so far in the grid. The Load handler ignores this result.
+' so far in the grid. The Load handler shows a message for this result.
 LABEL_ERROR:
         mGetDBData = 0
         Exit Function
