@@ -554,6 +554,7 @@ Friend Class frmSelectFile
                                                 ArrKouzi(iDoryo).intNull = 1
                                             End If
                                         Else
+                                            ArrKouzi(iDoryo).strData = ""
                                             ArrKouzi(iDoryo).intNull = 1
                                         End If
                                     Else
@@ -686,6 +687,15 @@ Friend Class frmSelectFile
 ErrorHandler: 
 		
 		FileClose(intOutPutFileNo)
+		
+		If oraRec2 IsNot Nothing Then
+			oraRec2.Close()
+			oraRec2 = Nothing
+		End If
+		If oraRec IsNot Nothing Then
+			oraRec.Close()
+			oraRec = Nothing
+		End If
 		
 		intRet = pPutErrMsg(Err.Description, 0, "公共工事土量調査入力システム", vbMsg)
 		Exit Function
@@ -1297,11 +1307,17 @@ ErrorHandler:
 
 ExitErr:
 
+        strImportData = Err.Description
+
         'ファイル閉じる
         FileClose(intInPutFileNo)
 
+        If oraRec IsNot Nothing Then
+            oraRec.Close()
+        End If
         oraRec = Nothing
         '工事用DB切断
+        gclsDB.DisconnectDatabase()
         gclsDB = New DBClass(gstrDBName)
 
         frmProgress.Close()
@@ -1309,7 +1325,9 @@ ExitErr:
 
         mInDoryoData = 0
 
-        ret = pPutErrMsg(Err.Description, 0, "公共工事土量調査入力システム", Msg)
+        If Len(strImportData) > 0 Then
+            ret = pPutErrMsg(strImportData, 0, "公共工事土量調査入力システム", Msg)
+        End If
 
         Exit Function
 
@@ -1480,13 +1498,14 @@ ExitErr3:
                     iFld = Mid(rstrBuff, k1 + 1, i - k1 - 1)
                     k2 = InStr(1, iFld, ",")
 
-                    If k2 > 0 Then
+                    Do While k2 > 0
                         ' k1 is the opening quote and k2 is the comma's offset inside the quoted
                         ' text, so k1 + k2 is the comma's position in the whole line. For x,"a,b"
                         ' the quote is at 3, the comma is 2nd in a,b, and position 5 is
                         ' overwritten with vbLf.
                         Mid(rstrBuff, k2 + k1, 1) = vbLf
-                    End If
+                        k2 = InStr(k2 + 1, iFld, ",")
+                    Loop
 
                     i = i
 
