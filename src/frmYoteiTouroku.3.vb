@@ -242,8 +242,8 @@ Partial Friend Class frmYoteiTouroku
             ElseIf Len(txtKouziName.Text) > 0 Then
             ElseIf Len(txtSekouBasyo.Text) > 0 Then
             ElseIf Len(txtMesh.Text) > 0 Then
-            ElseIf Len(EdBoxIdo.SelectedText) > 0 Then
-            ElseIf Len(EdBoxKeido.SelectedText) > 0 Then
+            ElseIf EdBoxIdo.MaskedTextProvider.AssignedEditPositionCount > 0 Then
+            ElseIf EdBoxKeido.MaskedTextProvider.AssignedEditPositionCount > 0 Then
             ElseIf cboOkiba.SelectedIndex > 0 Then
             Else
                 For i = 0 To 2
