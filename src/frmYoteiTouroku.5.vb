@@ -210,6 +210,7 @@ mGetTourokuData_Err:
 		
 		gstrExeErrMSG = gkMsgDbErrExe
 		
+		If Not rrs Is Nothing Then rrs.Close()
 		' Any error while reading returns False (0) and leaves the message in gstrExeErrMSG. Boxes
 		' filled before the error keep their values.
 		mGetTourokuData = 0
