@@ -179,11 +179,13 @@ Partial Friend Class frmYoteiTouroku
 			frmKensaku = New frmKensaku
 			frmKensaku.lblTitle.Text = "登録済データの検索"
 			frmKensaku.ShowDialog()
+			frmKensaku.Dispose()
 
 			If gblnKensakuOK = True Then
 				frmKouziList = New frmKouziList
 				frmKouziList.lblTitle.Text = "登録済データの一覧"
 				frmKouziList.ShowDialog()
+				frmKouziList.Dispose()
 			Else
 				'UPGRADE_WARNING: オブジェクト gblnKouziListOK をプロパティ以外の変数に格納できません。詳細については、'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keywordid="6BA9B8D2-2A32-4B6E-8D36-44949974A5B4"' をクリックしてください。
 				gblnKouziListOK = False
