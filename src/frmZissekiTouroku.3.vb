@@ -233,8 +233,9 @@ Partial Friend Class frmZissekiTouroku
 
         gclsDB.DataReader(strSQL, rsd_SYS)
 
-        ' When the query returns no rows, the passed array is left as it was and the function
-        ' still returns -1.
+        ' When the query returns no rows, the passed array holds only the blank element 0 and the
+        ' function still returns -1.
+        ReDim rusrLastHan(0)
         intCnt = 0
         Do While rsd_SYS.Read
 
@@ -258,6 +259,11 @@ Partial Friend Class frmZissekiTouroku
         Exit Function
 
 mFillLastHanData_Err:
+
+        If Not rsd_SYS Is Nothing Then
+            rsd_SYS.Close()
+            rsd_SYS = Nothing
+        End If
 
         mGetLastHan = 0
 
