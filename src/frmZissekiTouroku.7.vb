@@ -152,6 +152,10 @@ Partial Friend Class frmZissekiTouroku
         Exit Function
 Errentry:
         mGetTourokuData = 0
+        If Not rdTYOUSA Is Nothing Then
+            If Not rdTYOUSA.IsClosed Then rdTYOUSA.Close()
+            rdTYOUSA = Nothing
+        End If
 
     End Function
 
