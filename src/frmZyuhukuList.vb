@@ -52,6 +52,8 @@ Friend Class frmZyuhukuList
 	Private Sub frmZyuhukuList_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
 		Dim intRet As Integer
 		Dim shtData As Short
+		Dim Msg As String
+		Dim Response As Object = Nothing
 		
 		System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
 		
@@ -79,6 +81,11 @@ Friend Class frmZyuhukuList
 		intRet = mGetDBData(gintZyuhuku, shtData)
 		
 		System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
+		
+		If intRet <> -1 Then
+			Msg = "工事情報の取得に失敗しました。"
+			intRet = pPutErrMsg(Msg, 0, "公共工事土量調査入力システム", Response)
+		End If
 	End Sub
 	
 	Private Function mGetDBData(ByRef rintZyuhuku As Short, ByRef rintSurvey As Short) As Short
@@ -299,6 +306,10 @@ Friend Class frmZyuhukuList
 		Exit Function
 ' Any error returns 0. Rows loaded before the error stay in strDupData but never reach the grid.
 ErrorHandler: 
+		If Not rsData Is Nothing Then rsData.Close()
+		rsData = Nothing
+		If Not tbl Is Nothing Then tbl.Dispose()
+		tbl = Nothing
 		mGetDBData = 0
 	End Function
 	
@@ -317,7 +328,7 @@ ErrorHandler:
 			If CBool(gridView.Item(0, rintI).Value) Then
 				i = i + 1
 				ReDim Preserve gusrSelKouziChk(i)
-				gusrSelKouziChk(i).lngKouziID = CShort(gridView.Item(1, rintI).Value)
+				gusrSelKouziChk(i).lngKouziID = CInt(gridView.Item(1, rintI).Value)
 				gusrSelKouziChk(i).strHatyuDai = CStr(gridView.Item(14, rintI).Value)
 				gusrSelKouziChk(i).strHatyuTyu = CStr(gridView.Item(15, rintI).Value)
 				gusrSelKouziChk(i).strHatyuSyo = CStr(gridView.Item(16, rintI).Value)

@@ -56,6 +56,16 @@ Public Class DuplicateRestoreTests
         End Using
         Assert.Equal(0, DelFlag(1, 1))
         Assert.Equal(1, DelFlag(2, 1))
+
+        ' 工事IDが Short の範囲（32767）を超えていても削除できる
+        Kouji(40000, 1)
+        Using boxes As New MsgBoxes(DialogResult.OK, DialogResult.OK)
+            Dim list As frmZyuhukuList = DupList(3, Function(z) z.cmdZyuhuku)
+            Assert.Equal("1,40000", ListedIds(list.gridView))
+            list.gridView(0, 1).Value = True
+            list.cmdKakutei.PerformClick()
+        End Using
+        Assert.Equal(1, DelFlag(40000, 1))
     End Sub
 
     <Fact>
