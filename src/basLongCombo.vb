@@ -275,12 +275,12 @@ Module basLongCombo
     Public Function ExitComboMsg(ByRef pcboDmy As ComboBox, ByRef ppicDmy As PictureBox, ByRef plblDmy As Label) As Object
         Dim lngLoop As Short
         Dim lngLoop2 As Short
-        Dim intDel As Short
+        Dim intKeep As Short
 
         '登録済み以外は無視する
         If mcboCount > 0 Then
 
-            intDel = 0
+            intKeep = 0
             '該当データを除いて詰める
             For lngLoop = 1 To mcboCount
 
@@ -292,9 +292,7 @@ Module basLongCombo
                     mcboDsps(lngLoop).intDel = -1
                 Else
 
-                    ' Despite its name, intDel counts the surviving entries and becomes the new
-                    ' count.
-                    intDel = intDel + 1
+                    intKeep = intKeep + 1
                 End If
             Next
 
@@ -317,10 +315,10 @@ Module basLongCombo
                     Next lngLoop2
                 End If
             Next lngLoop
-            mcboCount = intDel
+            mcboCount = intKeep
 
             ' Truncates the marked entries left at the tail.
-            ReDim Preserve mcboDsps(intDel)
+            ReDim Preserve mcboDsps(intKeep)
 
             ' Indices shifted, so the remembered positions no longer point at the right combos and
             ' are cleared.
