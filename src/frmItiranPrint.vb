@@ -424,6 +424,7 @@ Err_Renamed:
                     ReDim Preserve aryPrintData(23, idryo)
 
                     ' データと土量計画の行を設定する
+                    seikyu = ""
                     For retu = intPrintKensu - 1 To intPrintKensu
                         For j_No = 0 To 14
 
@@ -432,8 +433,8 @@ Err_Renamed:
                             aryPrintData(j_No, idryo - 1) = aryKoujiData(j_No, retu)
                             If j_No = maxret Then
                                 If aryKoujiData(j_No, retu) <> "" Then
-                                    ' seikyu keeps the formatted order money. It is written to
-                                    ' column 9 of each soil record only for survey rank 2.
+                                    ' seikyu keeps this work's formatted order money. It is written
+                                    ' to column 9 of each soil record only for survey rank 2.
                                     seikyu = VB6.Format(aryKoujiData(maxret, retu), "###,###,###,##0")
                                 End If
                             End If
@@ -550,11 +551,12 @@ Err_Renamed:
 		mSetDoryoData = -1
 		Exit Function
 Err_Renamed: 
+		I = pPutErrMsg(Err.Description, 0, "公共工事土量調査入力システム", log_type)
 	End Function
 	''' <summary>
 	''' Pastes data, indexed (column, row), into a copy of the template chosen by xlKubun, repeating
 	''' the template page as needed. iMaxRow is the index of the last data row. Returns True once the
-	''' preview is reached, and False for an unknown kind.
+	''' preview is reached, and False for an unknown kind or an error.
 	''' </summary>
 	Private Function ExcelOut(ByRef data As Object, ByVal xlKubun As Short, ByVal iMaxRow As Integer) As Boolean
 		' Excel「印刷帳票」に大量データを貼付
@@ -696,8 +698,8 @@ Err_Renamed:
             objRng = Worksheet.Rows("1:" & CStr(maxgyo))
             objRng1 = Worksheet.Rows((iLoop * maxgyo) + 1)
             objRng.Copy(objRng1)
-            System.Runtime.InteropServices.Marshal.ReleaseComObject(objRng)
-            System.Runtime.InteropServices.Marshal.ReleaseComObject(objRng1)
+            MRComObject(objRng)
+            MRComObject(objRng1)
         Next iLoop
 		objRng = Worksheet.Range("A1") 
 		objRng.Select()
@@ -796,9 +798,8 @@ Err_Renamed:
 
 		Exit Function
 Err_Renamed:
-        ' Any error resumes at the statement after the failing one, so the remaining steps and the
-        ' preview still run.
-        Resume Next
+        ' Any error ends the output here, and False tells the caller.
+        Exit Function
 
 	End Function
 

@@ -18,8 +18,8 @@ Public Class PrintTests
             .strHatyuSai = "0001", .strEntryData = strEntry, .intSurbeyRank = CShort(rank)})
     End Sub
 
-    ' 実行の後と同じ状態で一覧ボタンを押し、Temp.xls を返す（改ページ行は除き、その位置は breaks に）
-    Private Function Print(ByVal blnDoryo As Boolean, ByRef breaks As List(Of Integer)) As List(Of String())
+    ' 実行の後と同じ状態で一覧ボタンを押し、出たメッセージを返す
+    Private Function Click(ByVal blnDoryo As Boolean) As List(Of String)
         ReDim gusrSelKouziChk(mTicked.Count)
         For i As Integer = 1 To mTicked.Count
             gusrSelKouziChk(i) = mTicked(i - 1)
@@ -28,8 +28,13 @@ Public Class PrintTests
         Using boxes As New MsgBoxes(), frm As New frmItiranPrint
             frm.Show()
             If blnDoryo Then frm.cmdDosituList.PerformClick() Else frm.cmdItiranList.PerformClick()
-            Assert.Empty(boxes.Texts)
+            Return boxes.Texts
         End Using
+    End Function
+
+    ' 一覧ボタンを押し、Temp.xls を返す（改ページ行は除き、その位置は breaks に）
+    Private Function Print(ByVal blnDoryo As Boolean, ByRef breaks As List(Of Integer)) As List(Of String())
+        Assert.Empty(Click(blnDoryo))
         Dim rows As New List(Of String())
         breaks = New List(Of Integer)
         For Each line As String In IO.File.ReadAllLines(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Temp.xls"))
@@ -63,6 +68,15 @@ Public Class PrintTests
         Assert.Equal({"工事情報一覧リスト", strToday, strToday}, {Cell(rows, 49, 1), Cell(rows, 2, 9), Cell(rows, 50, 9)})
         Assert.Equal(rows(2), rows(50))
         Assert.Equal({"23", "03-2222-23"}, {Cell(rows, 53, 1), Cell(rows, 54, 5)})
+
+        ' 雛形が無ければ、失敗を知らせる
+        Dim strTemplate As String = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "TEMP工事情報一覧リスト.xls")
+        IO.File.Move(strTemplate, strTemplate & ".off")
+        Try
+            Assert.Equal({"出力から例外発生"}, Click(False))
+        Finally
+            IO.File.Move(strTemplate & ".off", strTemplate)
+        End Try
     End Sub
 
     <Fact>
@@ -70,6 +84,8 @@ Public Class PrintTests
         TestDb.Open()
         AddKouzi(1, 1, 2)
         AddKouzi(2, 2, 30)
+        AddKouzi(3, 2, 1)
+        gclsDB.ExecuteNonQuery("UPDATE DC_CONSTRUCTION SET ORDER_MONEY=NULL WHERE CONSTRUCTION_ID=3", Nothing)
         Dim breaks As List(Of Integer) = Nothing
         Dim rows As List(Of String()) = Print(True, breaks)
 
@@ -87,6 +103,12 @@ Public Class PrintTests
         Assert.Equal({65}, breaks)
         Assert.Equal({"土量情報一覧リスト", Now.ToString("yyyy/MM/dd")}, {Cell(rows, 65, 1), Cell(rows, 66, 24)})
         Assert.Equal({"2,900", "3,000", "砂質土30"}, {Cell(rows, 69, 21), Cell(rows, 71, 21), Cell(rows, 72, 18)})
+        ' 請負金額の無い実績は、前の工事の金額を引き継がない
+        Assert.Equal({"3", "実績", ""}, {Cell(rows, 73, 1), Cell(rows, 73, 2), Cell(rows, 73, 10)})
+
+        ' 土量の無い行があれば、何も出さずにエラーを知らせる
+        gclsDB.ExecuteNonQuery("UPDATE DC_MUD SET MUD_QUANTITY=NULL WHERE CONSTRUCTION_ID=3", Nothing)
+        Assert.Single(Click(True))
     End Sub
 
 End Class
