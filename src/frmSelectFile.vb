@@ -889,6 +889,7 @@ ErrorHandler:
         Dim strData As String
         Dim strStr As String
         Dim strHistoryData As String
+        Dim strBackup As String = ""
 
 		Dim i_Sel As Short
         Dim ii_Sel As Short
@@ -981,6 +982,12 @@ ErrorHandler:
         '登録済みデータ削除
         '------------------------------------------
         If rintFlg = 1 Then
+
+            ' The closed database is copied first, so that a failed import can put it back.
+            gclsDB.DisconnectDatabase()
+            If Not pFileCopy(gstrDBName, gstrDBName & ".KARI") Then GoTo ExitErr
+            strBackup = gstrDBName & ".KARI"
+            gclsDB = New DBClass(gstrDBName)
 
             '削除SQL文作成　
             Call pDeleteKouji(strSQL)
@@ -1302,7 +1309,8 @@ ErrorHandler:
 
         End If
 
-        ' -1 is success. Each exit label below returns 0.
+        If strBackup <> "" Then pFileDel(strBackup)
+        ' -1 is success. Each exit label below returns 0, after putting back the copy made in mode 1.
         Return -1
 
 ExitErr:
@@ -1318,6 +1326,7 @@ ExitErr:
         oraRec = Nothing
         '工事用DB切断
         gclsDB.DisconnectDatabase()
+        If strBackup <> "" Then gclsDB.DisconnectDatabase() : pFileCopy(strBackup, gstrDBName) : pFileDel(strBackup)
         gclsDB = New DBClass(gstrDBName)
 
         frmProgress.Close()
@@ -1339,6 +1348,7 @@ ExitErr2:
         oraRec = Nothing
 
         '工事用DB切断
+        If strBackup <> "" Then gclsDB.DisconnectDatabase() : pFileCopy(strBackup, gstrDBName) : pFileDel(strBackup)
         gclsDB = New DBClass(gstrDBName)
 
         frmProgress.Close()
@@ -1384,6 +1394,7 @@ ExitErr3:
         oraRec = Nothing
 
         '工事用DB切断
+        If strBackup <> "" Then gclsDB.DisconnectDatabase() : pFileCopy(strBackup, gstrDBName) : pFileDel(strBackup)
         gclsDB = New DBClass(gstrDBName)
 
         frmProgress.Close()

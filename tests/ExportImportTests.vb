@@ -101,6 +101,13 @@ Public Class ExportImportTests
         Assert.Equal(1, Count("DC_MUD"))
         Assert.Equal(IO.Path.GetFileName(strCsv), CStr(Scalar("SELECT FILE_NAME FROM DC_IMPORT_HISTORY")))
         Assert.Equal(1, Count("DC_IMPORT_HISTORY"))
+
+        ' 行にエラーのあるファイルなら、削除した登録済みデータと履歴を元に戻す
+        Dim lines() As String = IO.File.ReadAllLines(strCsv)
+        lines(2) = lines(2).Replace("""101010001""", """10101001""")
+        IO.File.WriteAllLines(strCsv & ".csv", lines)
+        Assert.Equal("公共工事土量調査データの取り込みに失敗しました。", Kakutei(2, strCsv & ".csv", OK).Last)
+        Assert.Equal({1, 1, 1}, {Count("DC_CONSTRUCTION"), Count("DC_MUD"), Count("DC_IMPORT_HISTORY")})
     End Sub
 
     <Fact>
