@@ -735,8 +735,8 @@ Module basLongCombo
         For intLoop = 1 To intCount
 
 
-            ' Codes are 2003 plus the position, so the first code is 2004 whatever the start year.
-            rmusrTyousaTime(intLoop).intCode = 2003 + intLoop
+            ' Codes are the Western years of the labels: 平成 year 16 is 2004.
+            rmusrTyousaTime(intLoop).intCode = 1987 + CShort(gstrTyousaTimeS) + intLoop
             ' Year digits are shown full-width. Example: start 16 gives 平成１６年度 as the first label.
             strDmp = "平成" & StrConv(CStr(CDbl(gstrTyousaTimeS) + intLoop - 1), VbStrConv.Wide) & "年度"
             rmusrTyousaTime(intLoop).strNaiyou = strDmp

@@ -21,6 +21,10 @@ Public Class DatabaseTests
         Assert.Equal("砂、礫及びこれらに準ずるもの", gusrDosituKubun(1).strSetumei)
         Assert.Equal(38 - 16 + 1, UBound(gusrTyousaTime))
         Assert.Equal("平成１６年度", gusrTyousaTime(1).strNaiyou)
+        ' 年度のコードは表示の年（平成２０年度は 2008）
+        gstrTyousaTimeS = "20"
+        Assert.Equal(CShort(-1), pGetCmbTyousaTime(gusrTyousaTime))
+        Assert.Equal({"平成２０年度", "2008"}, {gusrTyousaTime(1).strNaiyou, CStr(gusrTyousaTime(1).intCode)})
 
         ' コード表が無ければ SQL のエラーが表に出て、失敗を返す（Sub Main は起動を止める）
         gclsDB.ExecuteQuery("DROP TABLE HD_APPOINT_DISPOSE_CODE")
