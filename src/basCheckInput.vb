@@ -97,8 +97,8 @@ Module basCheckInput
 		pChkLength = True
 		iStrLen = Len(rstrBuff)
 		
-        ' The limit is 1 to 50 characters.
-        If iStrLen = 0 Or iStrLen > 50 Then
+        ' The limit is 1 to rintLength characters.
+        If iStrLen = 0 Or iStrLen > rintLength Then
             pChkLength = False
         End If
 		
@@ -412,8 +412,7 @@ Module basCheckInput
                 And (Wform.Controls(lp).Visible = True And Wform.Controls(lp).Enabled = True) Then
                     If TypeOf Wform.Controls(lp) Is System.Windows.Forms.Button Then
                         ' Setting lp to -1 restarts the scan at index 0 for the next TabIndex.
-                        ' Buttons, hidden controls and disabled controls are skipped this way. If
-                        ' no control holds frmNxt, focus does not move.
+                        ' Buttons, hidden controls and disabled controls are skipped this way.
                         lp = -1 : frmNxt = frmNxt + 1
                     Else
                         Call Wform.Controls(lp).Focus()
@@ -423,6 +422,8 @@ Module basCheckInput
                     lp = -1 : frmNxt = frmNxt + 1
                 End If
             End If
+            ' No input control holds frmNxt (a label, say): the scan goes on with the next TabIndex.
+            If lp = Wform.Controls.Count - 1 And frmNxt < wLMTab Then lp = -1 : frmNxt = frmNxt + 1
         Next lp
     End Sub
 
