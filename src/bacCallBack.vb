@@ -27,7 +27,7 @@ Module bacCallBack
 
     Private mbLocked As Boolean
     Function SubClassProcHelp(ByVal hwndx As Int32, ByVal uMsg As Int32, _
- ByVal wParam As Int32, ByRef lParam As Int32) As Int32
+ ByVal wParam As Int32, ByVal lParam As Int32) As Int32
         ' Guards against re-entry: a message arriving while mWheelMinus or mWheelPlus is still
         ' running is not handled again, but it is still forwarded below.
         If mbLocked = False Then
@@ -60,7 +60,7 @@ Module bacCallBack
     ''' </summary>
     Private mbLocked1 As Boolean
     Function SubClassProcYotei(ByVal hwndx As Int32, ByVal uMsg As Int32, _
-ByVal wParam As Int32, ByRef lParam As Int32) As Int32
+ByVal wParam As Int32, ByVal lParam As Int32) As Int32
         If mbLocked1 = False Then
             mbLocked1 = True
             Select Case uMsg
@@ -83,7 +83,7 @@ ByVal wParam As Int32, ByRef lParam As Int32) As Int32
     End Function
     Private mbLocked2 As Boolean
     Function SubClassProcZisseki(ByVal hwndx As Int32, ByVal uMsg As Int32, _
-ByVal wParam As Int32, ByRef lParam As Int32) As Int32
+ByVal wParam As Int32, ByVal lParam As Int32) As Int32
         If mbLocked2 = False Then
             mbLocked2 = True
             Select Case uMsg
