@@ -979,15 +979,15 @@ ErrorHandler:
 
         End If
 
+        ' The closed database is copied first, so that a failed import can put it back.
+        gclsDB.DisconnectDatabase()
+        If Not pFileCopy(gstrDBName, gstrDBName & ".KARI") Then GoTo ExitErr
+        strBackup = gstrDBName & ".KARI"
+        gclsDB = New DBClass(gstrDBName)
+
         '登録済みデータ削除
         '------------------------------------------
         If rintFlg = 1 Then
-
-            ' The closed database is copied first, so that a failed import can put it back.
-            gclsDB.DisconnectDatabase()
-            If Not pFileCopy(gstrDBName, gstrDBName & ".KARI") Then GoTo ExitErr
-            strBackup = gstrDBName & ".KARI"
-            gclsDB = New DBClass(gstrDBName)
 
             '削除SQL文作成　
             Call pDeleteKouji(strSQL)
@@ -1310,7 +1310,7 @@ ErrorHandler:
         End If
 
         If strBackup <> "" Then pFileDel(strBackup)
-        ' -1 is success. Each exit label below returns 0, after putting back the copy made in mode 1.
+        ' -1 is success. Each exit label below returns 0, after putting back the copy made above.
         Return -1
 
 ExitErr:

@@ -178,11 +178,13 @@ Public Class ExportImportTests
         Assert.Equal(0, Count("DC_CONSTRUCTION"))
     End Sub
 
-    ' 機関コードが8桁の行：エラーで止まり、履歴は残らない
+    ' 機関コードが8桁の行：エラーで止まり、履歴は残らない（後の行でも、先に取り込んだ行は戻す）
     <Fact>
     Public Sub DataLineBreakingFieldRuleStopsImport()
-        Dim strCsv As String = ExportOne(1)
+        Dim strCsv As String = ExportOne(2)
         Dim lines() As String = IO.File.ReadAllLines(strCsv)
+        lines(3) = lines(3).Replace("""101010001""", """10101001""")
+        IO.File.WriteAllLines(strCsv & ".csv", lines)
         lines(2) = lines(2).Replace("""101010001""", """10101001""")
         Dim strBad As String = strCsv.Replace(".csv", "e.csv")
         IO.File.WriteAllLines(strBad, lines)
@@ -193,6 +195,8 @@ Public Class ExportImportTests
         Assert.Equal("公共工事土量調査データの取り込みに失敗しました。", texts(2))
         Assert.Equal(0, Count("DC_CONSTRUCTION"))
         Assert.Equal(0, Count("DC_IMPORT_HISTORY"))
+        Assert.Equal("公共工事土量調査データの取り込みに失敗しました。", Kakutei(2, strCsv & ".csv", OK).Last)
+        Assert.Equal({0, 0}, {Count("DC_CONSTRUCTION"), Count("DC_MUD")})
     End Sub
 
 End Class
