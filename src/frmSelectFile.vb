@@ -1309,8 +1309,8 @@ ErrorHandler:
 
         End If
 
-        If strBackup <> "" Then pFileDel(strBackup)
-        ' -1 is success. Each exit label below returns 0, after putting back the copy made above.
+        pFileDel(strBackup)
+        ' -1 is success. Each exit label below returns 0, and puts back the copy once it is made.
         Return -1
 
 ExitErr:
@@ -1326,7 +1326,7 @@ ExitErr:
         oraRec = Nothing
         '工事用DB切断
         gclsDB.DisconnectDatabase()
-        If strBackup <> "" Then gclsDB.DisconnectDatabase() : pFileCopy(strBackup, gstrDBName) : pFileDel(strBackup)
+        If strBackup <> "" Then pFileCopy(strBackup, gstrDBName) : pFileDel(strBackup)
         gclsDB = New DBClass(gstrDBName)
 
         frmProgress.Close()
